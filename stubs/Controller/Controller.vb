@@ -13,9 +13,11 @@ Module Controller
     ' A job in the order of the U command: bulk cutoff, bulk speed, dribble cutoff, dribble speed,
     ' target, check high, check low (weights x1000), drop open, drop closed, dribble delay (x10).
     ' Speeds are kept x54, as the controller reports them.
-    ReadOnly Jobs As New Dictionary(Of Integer, Integer()) From {{1, {8000, 4860, 9500, 1620, 10000, 10200, 9800, 10, 5, 5}}}
+    ' A slot that was never saved holds the factory job.
+    ReadOnly FactoryJob As Integer() = {8000, 4860, 9500, 1620, 10000, 10200, 9800, 10, 5, 5}
+    ReadOnly Jobs As New Dictionary(Of Integer, Integer())
     Dim JobNumber As Integer = 1
-    Dim Job As Integer() = CType(Jobs(1).Clone(), Integer())
+    Dim Job As Integer() = CType(FactoryJob.Clone(), Integer())
     ' Mode, auto dump, auto tare, settle x100, machine, dribble gate, bagger, sync dump.
     Dim Modes As String() = {"0", "0", "1", "150", "5", "1", "0", "2"}
     Dim Status As Integer = 0
@@ -57,8 +59,7 @@ Module Controller
                 Console.Error.WriteLine("job " & JobNumber & " saved")
             Case "L"c
                 JobNumber = CInt(Val(line.Substring(1)))
-                If Not Jobs.ContainsKey(JobNumber) Then Jobs(JobNumber) = CType(Job.Clone(), Integer())
-                Job = CType(Jobs(JobNumber).Clone(), Integer())
+                Job = CType(If(Jobs.ContainsKey(JobNumber), Jobs(JobNumber), FactoryJob).Clone(), Integer())
                 Console.Error.WriteLine("job " & JobNumber & " loaded")
             Case "S"c
                 If Status > 4 Then Return
