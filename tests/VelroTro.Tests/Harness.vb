@@ -31,14 +31,14 @@ Public Class ControllerStandIn
         Assert.True(Eventually(Function() File.Exists(PortName)), "the stand-in's port did not appear")
     End Sub
 
-    ''' <summary>How often the stand-in printed a line, such as "&lt; U,..." for a command it got.</summary>
+    ''' <summary>How many lines the stand-in printed that start so, such as "&lt; U," for the edits it got.</summary>
     Public Function Count(line As String) As Integer
         SyncLock Printed
-            Return Printed.ToString().Split({vbLf, vbCr}, StringSplitOptions.RemoveEmptyEntries).Count(Function(l) l = line)
+            Return Printed.ToString().Split({vbLf, vbCr}, StringSplitOptions.RemoveEmptyEntries).Count(Function(l) l.StartsWith(line))
         End SyncLock
     End Function
 
-    ''' <summary>Waits until the stand-in has printed a line the given number of times.</summary>
+    ''' <summary>Waits until the stand-in has printed such a line the given number of times.</summary>
     Public Function Heard(line As String, Optional times As Integer = 1) As Boolean
         Return Eventually(Function() Count(line) >= times)
     End Function

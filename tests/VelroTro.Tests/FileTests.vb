@@ -1,0 +1,42 @@
+Imports System.IO
+
+''' <summary>Jobs 12 and 13: the table and the window saved to files.</summary>
+Public Class FileTests
+
+    <Fact>
+    Public Sub TableDataIsSavedAsCsvWithCommasInValuesTurnedToSemicolons()
+        Using app As New ProgramUnderTest()
+            Dim f = app.Form
+            Dim saved = Path.Combine(Environment.CurrentDirectory, "table.csv")
+            Assert.True(app.Eventually(Function() f.txtTargetWeight.Text = "10"))
+            app.RunJob()
+            Dim time = app.Run(Function() f.tableData.Rows(0).Cells(2).Value)
+            app.Run(Sub() f.tableData.Rows(0).Cells(3).Value = "Dec 15, 2026")
+            app.Click(f.SaveDataToolStripMenuItem)
+            Assert.True(app.AnswerFileDialog(saved))
+            Assert.True(ControllerStandIn.Eventually(Function() File.Exists(saved)))
+            Dim lines = File.ReadAllLines(saved)
+            Assert.Equal("Run #,Weight,Time (s),TimeStamp,", lines(0))
+            Assert.Equal("1,10," & CStr(time) & ",Dec 15; 2026,", lines(1))
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub TheChartIsSavedAsAJpegPictureOfTheWindow()
+        Using app As New ProgramUnderTest()
+            Dim f = app.Form
+            Dim saved = Path.Combine(Environment.CurrentDirectory, "chart.jpg")
+            ' The picture reaches 350 by 200 past the window, which X refuses off the screen; each new
+            ' window in this process opens further down, so this one goes where the first opens.
+            app.Run(Sub() f.Location = Drawing.Point.Empty)
+            app.Click(f.SaveChartToolStripMenuItem)
+            Assert.True(app.AnswerFileDialog(saved))
+            Assert.True(ControllerStandIn.Eventually(Function() File.Exists(saved)))
+            Dim bounds = app.Run(Function() f.Bounds)
+            Using picture = Drawing.Image.FromFile(saved)
+                Assert.Equal(Drawing.Imaging.ImageFormat.Jpeg.Guid, picture.RawFormat.Guid)
+                Assert.Equal(New Drawing.Size(bounds.Width + 350, bounds.Height + 200), picture.Size)
+            End Using
+        End Using
+    End Sub
+End Class
