@@ -343,6 +343,7 @@ Partial Class frmDataLogger
         Me.tableData.Location = New System.Drawing.Point(4, 564)
         Me.tableData.Name = "tableData"
         Me.tableData.ReadOnly = True
+        Me.tableData.RowTemplate.Height = 26
         Me.tableData.ScrollBars = System.Windows.Forms.ScrollBars.Vertical
         Me.tableData.Size = New System.Drawing.Size(376, 140)
         Me.tableData.TabIndex = 23

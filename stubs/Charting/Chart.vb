@@ -107,8 +107,9 @@ Namespace System.Windows.Forms.DataVisualization.Charting
 
         Friend Shared Sub SetFont(spec As FontSpec, font As Font, color As Color)
             If font IsNot Nothing Then
+                ' ZedGraph sizes fonts in pixels; the code gives points.
                 spec.Family = font.Name
-                spec.Size = font.Size
+                spec.Size = font.SizeInPoints * 96 / 72
             End If
             spec.FontColor = color
             spec.IsBold = False

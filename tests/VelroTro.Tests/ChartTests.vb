@@ -1,5 +1,3 @@
-Imports System.Windows.Forms.DataVisualization.Charting
-
 ''' <summary>Jobs 10 and 14: the chart's options and clearing the chart and table.</summary>
 Public Class ChartTests
 
@@ -10,7 +8,6 @@ Public Class ChartTests
         Using app As New ProgramUnderTest()
             Dim f = app.Form
             Dim modes = {f.AppendDataToolStripMenuItem, f.ShowLastRunOnlyToolStripMenuItem, f.ShowLast5RunsToolStripMenuItem, f.AlignRunsInTimeToolStripMenuItem}
-            Assert.True(app.Eventually(Function() f.txtTargetWeight.Text = "10"))
             app.Run(Sub()
                         f.ChartOptionsToolStripMenuItem.PerformClick()
                         f.ShowLastRunOnlyToolStripMenuItem.PerformClick()
@@ -42,7 +39,6 @@ Public Class ChartTests
     Public Sub ClearEmptiesTheTableAndLeavesOneSeriesWithTheBands()
         Using app As New ProgramUnderTest()
             Dim f = app.Form
-            Assert.True(app.Eventually(Function() f.txtTargetWeight.Text = "10"))
             app.RunJob()
             app.Run(Sub() f.ClearDataToolStripMenuItem.PerformClick())
             Assert.Equal(0, app.Run(Function() f.tableData.Rows.Cast(Of DataGridViewRow).Count(Function(r) Not r.IsNewRow)))

@@ -1,5 +1,4 @@
 Imports System.IO
-Imports System.Windows.Forms.DataVisualization.Charting
 
 ''' <summary>Jobs 1, 2, 3 and 17: finding the controller, losing it, and closing the program.</summary>
 Public Class ConnectionTests
@@ -12,7 +11,6 @@ Public Class ConnectionTests
             Assert.Equal("Controller Found on Port /dev/ttyUSB0.", app.Run(Function() app.Form.txtStatusStrip.Text))
             Assert.True(app.Controller.Heard("< R"))
             Dim f = app.Form
-            Assert.True(app.Eventually(Function() f.txtTargetWeight.Text = "10"))
             Assert.Equal({"8", "90", "9.5", "30", "10", "10.2", "9.8", "1", "0.5", "0.5"},
                          app.Run(Function() {f.txtBulkCutoffWeight, f.txtBulkMotorSpeed, f.txtDribbleCutoffWeight, f.txtDribbleMotorSpeed, f.txtTargetWeight,
                                              f.txtCheckHi, f.txtCheckLo, f.txtDropOpen, f.txtDropClosed, f.txtDribbleDelay}.Select(Function(box) box.Text).ToArray()))

@@ -8,7 +8,6 @@ Public Class FileTests
         Using app As New ProgramUnderTest()
             Dim f = app.Form
             Dim saved = Path.Combine(Environment.CurrentDirectory, "table.csv")
-            Assert.True(app.Eventually(Function() f.txtTargetWeight.Text = "10"))
             app.RunJob()
             Dim time = app.Run(Function() f.tableData.Rows(0).Cells(2).Value)
             app.Run(Sub() f.tableData.Rows(0).Cells(3).Value = "Dec 15, 2026")

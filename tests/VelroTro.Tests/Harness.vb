@@ -89,6 +89,7 @@ Public Class ProgramUnderTest
         Ui.SetApartmentState(ApartmentState.STA)
         Ui.Start()
         Assert.True(shown.Wait(TimeSpan.FromSeconds(60)), "the main window did not open")
+        If withController Then Assert.True(Eventually(Function() Form.txtTargetWeight.Text = "10"), "the controller's job was not shown")
     End Sub
 
     Public Function Run(Of T)(action As Func(Of T)) As T

@@ -12,7 +12,6 @@ Public Class JobTests
     Public Sub EnterInABoxSendsTheJobAndTabOnlyInBulkCutoff()
         Using app As New ProgramUnderTest()
             Dim f = app.Form
-            Assert.True(app.Eventually(Function() f.txtTargetWeight.Text = "10"))
             app.Run(Sub()
                         f.txtBulkCutoffWeight.Text = "7.5"
                         Press(f.txtBulkCutoffWeight, Keys.Tab)
@@ -35,7 +34,6 @@ Public Class JobTests
     Public Sub SaveJobKeepsItAndLoadJobAsksForANumber()
         Using app As New ProgramUnderTest()
             Dim f = app.Form
-            Assert.True(app.Eventually(Function() f.txtTargetWeight.Text = "10"))
             app.Run(Sub()
                         f.txtTargetWeight.Text = "12"
                         f.btnUpdate.PerformClick()
@@ -65,7 +63,6 @@ Public Class JobTests
         Using app As New ProgramUnderTest()
             Dim f = app.Form
             Dim saved = Path.Combine(Environment.CurrentDirectory, "job.txt")
-            Assert.True(app.Eventually(Function() f.txtTargetWeight.Text = "10"))
             app.Click(f.SaveJobParametersToolStripMenuItem)
             Assert.True(app.AnswerFileDialog(saved))
             Assert.True(ControllerStandIn.Eventually(Function() File.Exists(saved)))

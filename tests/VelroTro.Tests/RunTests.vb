@@ -1,5 +1,4 @@
 Imports System.IO
-Imports System.Windows.Forms.DataVisualization.Charting
 
 ''' <summary>Jobs 4 to 7: the controller's job and status lines, and a run from Start to Dump.</summary>
 Public Class RunTests
@@ -50,7 +49,6 @@ Public Class RunTests
     Public Sub ARunIsPlottedLoggedAndDumped()
         Using app As New ProgramUnderTest()
             Dim f = app.Form
-            Assert.True(app.Eventually(Function() f.txtTargetWeight.Text = "10"))
             app.RunJob()
             Dim row = app.Run(Function() f.tableData.Rows(0).Cells.Cast(Of DataGridViewCell).Select(Function(c) c.Value).ToArray())
             Assert.Equal(1, row(0))
@@ -76,7 +74,6 @@ Public Class RunTests
     Public Sub PauseHoldsTheRunAndAbortStopsIt()
         Using app As New ProgramUnderTest()
             Dim f = app.Form
-            Assert.True(app.Eventually(Function() f.txtTargetWeight.Text = "10"))
             app.Run(Sub() f.btnStartJob.PerformClick())
             Assert.True(app.Eventually(Function() Val(f.txtSerialRead.Text) > 2))
             app.Run(Sub() f.btnPauseJob.PerformClick())
