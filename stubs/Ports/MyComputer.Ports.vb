@@ -56,6 +56,7 @@ Namespace My
                     Catch ex As IOException
                         port.Close()
                     Catch ex As InvalidOperationException
+                        ' The program closed the port meanwhile; the loop ends.
                     End Try
                     Thread.Sleep(20)
                 End While
