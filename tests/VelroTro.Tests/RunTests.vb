@@ -79,6 +79,8 @@ Public Class RunTests
             app.Run(Sub() f.btnPauseJob.PerformClick())
             Assert.True(app.Controller.Heard("< P"))
             Assert.Equal("Resume", app.Run(Function() f.btnPauseJob.Text))
+            ' A status line sent before the pause may still be on its way.
+            Threading.Thread.Sleep(500)
             Dim held = app.Run(Function() f.txtSerialRead.Text)
             Threading.Thread.Sleep(1000)
             Assert.Equal(held, app.Run(Function() f.txtSerialRead.Text))
