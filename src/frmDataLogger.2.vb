@@ -10,8 +10,8 @@ Partial Public Class frmDataLogger
             'Cycle through the serial ports:
             Try
                 ' A port that returns any line within the 3 second timeout is taken, whatever the
-                ' text. A port that fails to open or stays silent throws, and the loop moves on to
-                ' the next port.
+                ' text. A port that fails to open or stays silent throws, and the loop closes it and
+                ' moves on to the next port.
                 ControllerPort = My.Computer.Ports.OpenSerialPort(sp)
                 ControllerPort.ReadTimeout = 3000
                 ' Blocks up to 3000 ms per silent port, so N silent ports delay startup by up to
@@ -40,6 +40,7 @@ Partial Public Class frmDataLogger
                 End If
 
             Catch
+                If ControllerPort IsNot Nothing Then ControllerPort.Close()
                 btnRetry.Enabled = True
                 txtStatusStrip.Text = "Controller Not Found.... Please verify your controller is 'ON'."
             End Try
@@ -396,15 +397,15 @@ Partial Public Class frmDataLogger
             ' Inserted at row 0 so the newest run is listed first.
             tableData.Rows.Insert(0, 1)
             tableData.Rows(0).SetValues(JobNumber, Weight, ElapsedTime, Format(DateTime.Now, "G"))
-            ' Appends to a file named by the month number inside year and month-abbreviation
+            ' Appends to the day's file (month/day pattern "M") inside year and month-abbreviation
             ' folders. The writer is closed after each line, so each run is on disk at once; if
-            ' writing fails the table row still stays.
+            ' writing fails the table row still stays and the user is told.
             Dim output As StreamWriter = My.Computer.FileSystem.OpenTextFileWriter("C:\RenteRen\AutoSave\" & Format(DateTime.Now, "yyyy") & "\" & Format(DateTime.Now, "MMM") & "\" & Format(DateTime.Now, "M") & ".csv", True)
             output.WriteLine(JobNumber & "," & Weight & "," & ElapsedTime & "," & Format(DateTime.Now, "G")) 'ElapsedTime = Time in seconds  
             output.Close()
 
         Catch ex As Exception
-
+            MsgBox("The run could not be saved to the AutoSave file: " & ex.Message)
         End Try
     End Sub
 #End Region

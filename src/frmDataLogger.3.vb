@@ -299,8 +299,9 @@ Partial Public Class frmDataLogger
 
     Private Sub btnPauseJob_Click(sender As Object, e As EventArgs) Handles btnPauseJob.Click
         Try
-            ' The same "P" command is sent for both pause and resume. The local state flips before
-            ' the write, so a failed write leaves the two out of step.
+            ' The same "P" command is sent for both pause and resume. It is sent before the local
+            ' state flips, so a failed write changes neither.
+            ControllerPort.WriteLine("P")
             If IsWeighing = False Then
                 IsPaused = False
                 IsWeighing = True
@@ -313,7 +314,6 @@ Partial Public Class frmDataLogger
                 IsWeighing = False
                 btnPauseJob.Text = "Resume"
             End If
-            ControllerPort.WriteLine("P")
         Catch ex As Exception
 
         End Try
@@ -352,38 +352,42 @@ Partial Public Class frmDataLogger
 
     Private Sub frmDataLogger_Load(sender As Object, e As EventArgs) Handles MyBase.Load
         Try
-            If Not System.IO.Directory.Exists("C:\RenteRen\AutoSave") Then
-                System.IO.Directory.CreateDirectory("C:\RenteRen\AutoSave")
-            End If
+            Try
+                If Not System.IO.Directory.Exists("C:\RenteRen\AutoSave") Then
+                    System.IO.Directory.CreateDirectory("C:\RenteRen\AutoSave")
+                End If
 
-            If Not System.IO.Directory.Exists("C:\RenteRen\AutoSave\" & Format(DateTime.Now, "yyyy")) Then
-                System.IO.Directory.CreateDirectory("C:\RenteRen\AutoSave\" & Format(DateTime.Now, "yyyy"))
-            End If
+                If Not System.IO.Directory.Exists("C:\RenteRen\AutoSave\" & Format(DateTime.Now, "yyyy")) Then
+                    System.IO.Directory.CreateDirectory("C:\RenteRen\AutoSave\" & Format(DateTime.Now, "yyyy"))
+                End If
 
-            ' One folder per year, then per month abbreviation. Names follow the current culture.
-            If Not System.IO.Directory.Exists("C:\RenteRen\AutoSave\" & Format(DateTime.Now, "yyyy") & "\" & Format(DateTime.Now, "MMM")) Then
-                System.IO.Directory.CreateDirectory("C:\RenteRen\AutoSave\" & Format(DateTime.Now, "yyyy") & "\" & Format(DateTime.Now, "MMM"))
-            End If
+                ' One folder per year, then per month abbreviation. Names follow the current culture.
+                If Not System.IO.Directory.Exists("C:\RenteRen\AutoSave\" & Format(DateTime.Now, "yyyy") & "\" & Format(DateTime.Now, "MMM")) Then
+                    System.IO.Directory.CreateDirectory("C:\RenteRen\AutoSave\" & Format(DateTime.Now, "yyyy") & "\" & Format(DateTime.Now, "MMM"))
+                End If
 
-            ' Format "M" is the standard month/day pattern, e.g. "June 15.csv", which gives one
-            ' log per day. The header is written only when the file is new.
-            If Not My.Computer.FileSystem.FileExists("C:\RenteRen\AutoSave\" & Format(DateTime.Now, "yyyy") & "\" & Format(DateTime.Now, "MMM") & "\" & Format(DateTime.Now, "M") & ".csv") Then
-                Dim LogFile As System.IO.StreamWriter
+                ' Format "M" is the standard month/day pattern, e.g. "June 15.csv", which gives one
+                ' log per day. The header is written only when the file is new.
+                If Not My.Computer.FileSystem.FileExists("C:\RenteRen\AutoSave\" & Format(DateTime.Now, "yyyy") & "\" & Format(DateTime.Now, "MMM") & "\" & Format(DateTime.Now, "M") & ".csv") Then
+                    Dim LogFile As System.IO.StreamWriter
 
-                LogFile = My.Computer.FileSystem.OpenTextFileWriter("C:\RenteRen\AutoSave\" & Format(DateTime.Now, "yyyy") & "\" & Format(DateTime.Now, "MMM") & "\" & Format(DateTime.Now, "M") & ".csv", False)
+                    LogFile = My.Computer.FileSystem.OpenTextFileWriter("C:\RenteRen\AutoSave\" & Format(DateTime.Now, "yyyy") & "\" & Format(DateTime.Now, "MMM") & "\" & Format(DateTime.Now, "M") & ".csv", False)
 
-                LogFile.WriteLine("Job Number, Final Weight, Run Time(s), Time Stamp")
+                    LogFile.WriteLine("Job Number, Final Weight, Run Time(s), Time Stamp")
 
-                LogFile.Close()
+                    LogFile.Close()
 
-            End If
+                End If
+            Catch ex As Exception
+                MsgBox("The AutoSave file could not be created: " & ex.Message)
+            End Try
 
             ' A background thread doesn't keep the process alive after the form closes.
             t.Start()
             t.IsBackground = True
 
-            ' Everything shares one Try, so a folder or file error skips the thread start, the
-            ' connection and the chart setup.
+            ' A folder or file error is reported above and doesn't skip the thread start, the
+            ' connection or the chart setup.
             ConnectToController()
             InitializePlot()
 
@@ -435,9 +439,9 @@ Partial Public Class frmDataLogger
             For Each row As DataGridViewRow In tableData.Rows
                 For Each cell As DataGridViewCell In row.Cells
                     ' Commas in values become semicolons so a cell can't split into two columns.
-                    ' Empty cells are skipped entirely, which shifts later cells in that row one
-                    ' column left.
-                    If Not cell.Value Is Nothing Then strTableText = strTableText & cell.Value.ToString.Replace(",", ";") & ","
+                    ' An empty cell still gets its separator, so later cells keep their columns.
+                    If Not cell.Value Is Nothing Then strTableText = strTableText & cell.Value.ToString.Replace(",", ";")
+                    strTableText = strTableText & ","
                 Next
                 strTableText = strTableText & vbCr & vbLf
             Next
@@ -455,6 +459,7 @@ Partial Public Class frmDataLogger
                 tableData.ClearSelection()
             End If
         Catch ex As Exception
+            MsgBox("The table could not be saved: " & ex.Message)
         End Try
     End Sub
 

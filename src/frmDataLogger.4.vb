@@ -200,6 +200,7 @@ Partial Public Class frmDataLogger
         Dim formchart As Integer = 0
         'Copy image from screen to bitmap
         graph.CopyFromScreen(Me.Location, New Point(0, 0), ScreenShot.Size)
+        graph.Dispose()
         If Not Directory.Exists("C:\RenteRen\ChartPictures") Then
             Directory.CreateDirectory("C:\RenteRen\ChartPictures")
         End If
@@ -209,6 +210,7 @@ Partial Public Class frmDataLogger
         If SaveFileDialog1.ShowDialog = Windows.Forms.DialogResult.OK Then
             ScreenShot.Save(SaveFileDialog1.FileName, System.Drawing.Imaging.ImageFormat.Jpeg)
         End If
+        ScreenShot.Dispose()
     End Sub
 
     Private Sub SaveJobParametersToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles SaveJobParametersToolStripMenuItem.Click
@@ -248,7 +250,7 @@ Partial Public Class frmDataLogger
                 file.Close()
             End If
         Catch ex As Exception
-
+            MsgBox("The job parameters could not be saved: " & ex.Message)
         End Try
     End Sub
 

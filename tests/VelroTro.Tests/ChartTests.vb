@@ -27,7 +27,7 @@ Public Class ChartTests
             Assert.Equal(run.Points.Max(Function(p) p.XValue) + 0.5, app.Run(Function() f.chrtDataPlot.ChartAreas(0).AxisX.Maximum), 6)
             Assert.Equal(0, app.Run(Function() f.chrtDataPlot.Series("Run2").Points(0).XValue))
             app.Click(f.ChartOptionsToolStripMenuItem)
-            Assert.True(app.AnswerMessage(Locked))
+            Assert.True(ProgramUnderTest.AnswerMessage(Locked))
             Assert.False(app.Run(Function() f.ChartOptionsToolStripMenuItem.DropDown.Enabled))
             ' Locked, a click leaves auto zoom on.
             app.Run(Sub() f.AutoZoomOnDribbleToolStripMenuItem.PerformClick())

@@ -22,9 +22,29 @@ Public Class ConnectionTests
     End Sub
 
     <Fact>
+    Public Sub StartWithoutItsAutoSaveFolderStillFindsTheController()
+        Dim folder = Environment.CurrentDirectory
+        ' A file holds the folder's name, so the folder can't be made.
+        Environment.CurrentDirectory = Directory.CreateDirectory(Path.Combine(folder, "taken")).FullName
+        File.WriteAllText("C:\RenteRen\AutoSave", "")
+        Try
+            Dim told = Task.Run(Function() ProgramUnderTest.AnswerMessage("The AutoSave file could not be created"))
+            Using app As New ProgramUnderTest()
+                Assert.True(told.Result)
+                Assert.Equal("Controller Found on Port /dev/ttyUSB0.", app.Run(Function() app.Form.txtStatusStrip.Text))
+                Assert.Equal(3, app.Run(Function() app.Form.chrtDataPlot.ChartAreas(0).AxisY.StripLines.Count))
+            End Using
+        Finally
+            Environment.CurrentDirectory = folder
+        End Try
+    End Sub
+
+    <Fact>
     Public Sub RetryFindsAControllerThatWasOff()
-        Using app As New ProgramUnderTest(withController:=False)
+        ' A port that never answers is tried, closed and passed over.
+        Using silent As New ControllerStandIn("/dev/ttyUSB1", "sleep 120"), app As New ProgramUnderTest(withController:=False)
             Assert.Equal("Controller Not Found.... Please verify your controller is 'ON'.", app.Run(Function() app.Form.txtStatusStrip.Text))
+            Assert.False(CType(ProgramUnderTest.Field(app.Form, "ControllerPort"), IO.Ports.SerialPort).IsOpen)
             Assert.True(app.Run(Function() app.Form.btnRetry.Enabled))
             app.Controller = New ControllerStandIn()
             app.Run(Sub() app.Form.btnRetry.PerformClick())
@@ -38,7 +58,7 @@ Public Class ConnectionTests
     Public Sub AControllerThatGoesAwayIsReported()
         Using app As New ProgramUnderTest()
             app.Controller.Dispose()
-            Assert.True(app.AnswerMessage(ProgramUnderTest.Disconnected))
+            Assert.True(ProgramUnderTest.AnswerMessage(ProgramUnderTest.Disconnected))
             Assert.True(app.Eventually(Function() app.Form.btnRetry.Enabled))
             Assert.Equal("Controller Not Found.... Please verify your controller is 'ON'.", app.Run(Function() app.Form.txtStatusStrip.Text))
         End Using

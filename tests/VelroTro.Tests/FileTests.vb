@@ -10,13 +10,25 @@ Public Class FileTests
             Dim saved = Path.Combine(Environment.CurrentDirectory, "table.csv")
             app.RunJob()
             Dim time = app.Run(Function() f.tableData.Rows(0).Cells(2).Value)
-            app.Run(Sub() f.tableData.Rows(0).Cells(3).Value = "Dec 15, 2026")
+            ' An empty cell keeps its place between the separators.
+            app.Run(Sub()
+                        f.tableData.Rows(0).Cells(1).Value = Nothing
+                        f.tableData.Rows(0).Cells(3).Value = "Dec 15, 2026"
+                    End Sub)
             app.Click(f.SaveDataToolStripMenuItem)
             Assert.True(app.AnswerFileDialog(saved))
             Assert.True(ControllerStandIn.Eventually(Function() File.Exists(saved)))
             Dim lines = File.ReadAllLines(saved)
             Assert.Equal("Run #,Weight,Time (s),TimeStamp,", lines(0))
-            Assert.Equal("1,10," & CStr(time) & ",Dec 15; 2026,", lines(1))
+            Assert.Equal("1,," & CStr(time) & ",Dec 15; 2026,", lines(1))
+            ' A file that another program holds open can't be replaced, and the user is told.
+            Using held As New FileStream(saved, FileMode.Open, FileAccess.Read, FileShare.None)
+                app.Click(f.SaveDataToolStripMenuItem)
+                Dim replace = Task.Run(Function() ProgramUnderTest.AnswerMessage("""" & saved & """ already exists. Do you want to overwrite it?"))
+                Assert.True(app.AnswerFileDialog(saved))
+                Assert.True(replace.Result)
+                Assert.True(ProgramUnderTest.AnswerMessage("The table could not be saved"))
+            End Using
         End Using
     End Sub
 

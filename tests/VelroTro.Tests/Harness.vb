@@ -14,13 +14,16 @@ Public Class ControllerStandIn
     Implements IDisposable
 
     Public Const PortName = "/dev/ttyUSB0"
+    Private ReadOnly Port As String
     Private ReadOnly Socat As Process
     Private ReadOnly Printed As New Text.StringBuilder
 
-    Public Sub New()
-        File.Delete(PortName)
+    ''' <summary>Another port and program, such as "sleep 60", make a port that never answers.</summary>
+    Public Sub New(Optional port As String = PortName, Optional program As String = Nothing)
+        Me.Port = port
+        File.Delete(port)
         Dim exe = Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "Controller.exe")
-        Socat = Process.Start(New ProcessStartInfo("socat", "PTY,link=" & PortName & ",raw,echo=0 EXEC:""mono " & exe & """") With {
+        Socat = Process.Start(New ProcessStartInfo("socat", "PTY,link=" & port & ",raw,echo=0 EXEC:""" & If(program, "mono " & exe) & """") With {
             .UseShellExecute = False, .RedirectStandardError = True})
         AddHandler Socat.ErrorDataReceived, Sub(sender, e)
                                                  SyncLock Printed
@@ -28,7 +31,7 @@ Public Class ControllerStandIn
                                                  End SyncLock
                                              End Sub
         Socat.BeginErrorReadLine()
-        Assert.True(Eventually(Function() File.Exists(PortName)), "the stand-in's port did not appear")
+        Assert.True(Eventually(Function() File.Exists(port)), "the stand-in's port did not appear")
     End Sub
 
     ''' <summary>How many lines the stand-in printed that start so, such as "&lt; U," for the edits it got.</summary>
@@ -47,7 +50,7 @@ Public Class ControllerStandIn
         ' socat removes its link when it ends on a TERM signal.
         If Not Socat.HasExited Then Process.Start("kill", CStr(Socat.Id)).WaitForExit()
         Socat.WaitForExit()
-        Eventually(Function() Not File.Exists(PortName))
+        Eventually(Function() Not File.Exists(Port))
     End Sub
 
     Public Shared Function Eventually(check As Func(Of Boolean), Optional seconds As Integer = 15) As Boolean
@@ -115,7 +118,7 @@ Public Class ProgramUnderTest
     End Sub
 
     ''' <summary>Waits for an open prompt of the given kind and answers it on its own thread.</summary>
-    Public Function Answer(isPrompt As Func(Of Form, Boolean), reply As Action(Of Form)) As Boolean
+    Public Shared Function Answer(isPrompt As Func(Of Form, Boolean), reply As Action(Of Form)) As Boolean
         Dim prompt As Form = Nothing
         If Not ControllerStandIn.Eventually(Function()
                                                 prompt = Application.OpenForms.Cast(Of Form).FirstOrDefault(isPrompt)
@@ -125,9 +128,9 @@ Public Class ProgramUnderTest
         Return True
     End Function
 
-    ''' <summary>Answers a message box with the given text by clicking its only button.</summary>
-    Public Function AnswerMessage(text As String) As Boolean
-        Return Answer(Function(f) f.GetType().Name = "MessageBoxForm" AndAlso CStr(Field(f, "msgbox_text")) = text,
+    ''' <summary>Answers a message box with the given text, or that text and ": " and an error, by clicking its only button.</summary>
+    Public Shared Function AnswerMessage(text As String) As Boolean
+        Return Answer(Function(f) f.GetType().Name = "MessageBoxForm" AndAlso (CStr(Field(f, "msgbox_text")) = text OrElse CStr(Field(f, "msgbox_text")).StartsWith(text & ": ")),
                       Sub(f) f.AcceptButton.PerformClick())
     End Function
 

@@ -67,6 +67,13 @@ Public Class RunTests
             Assert.True(app.Eventually(Function() f.txtStatus.Text = "Dump"))
             Assert.True(app.Eventually(Function() f.txtStatus.Text = "Job Stopped" AndAlso f.txtSerialRead.Text = "0" AndAlso f.btnStartJob.Visible))
             Assert.Equal("Start", app.Run(Function() f.btnStartJob.Text))
+            ' A run that the day's file can't take, here held open by another program, is reported.
+            Using held As New FileStream(today, FileMode.Open, FileAccess.Read, FileShare.None)
+                app.Run(Sub() f.btnStartJob.PerformClick())
+                Assert.True(app.Eventually(Function() f.txtStatus.Text = "Evaluating", 30))
+                Assert.True(ProgramUnderTest.AnswerMessage("The run could not be saved to the AutoSave file"))
+            End Using
+            Assert.True(app.Eventually(Function() f.btnStartJob.Text = "Dump"))
         End Using
     End Sub
 
