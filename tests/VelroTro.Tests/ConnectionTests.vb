@@ -23,7 +23,7 @@ Public Class ConnectionTests
 
     <Fact>
     Public Sub StartWithoutItsAutoSaveFolderStillFindsTheController()
-        Dim folder = Environment.CurrentDirectory
+        Dim folder = ProgramUnderTest.Folder
         ' A file holds the folder's name, so the folder can't be made.
         Environment.CurrentDirectory = Directory.CreateDirectory(Path.Combine(folder, "taken")).FullName
         File.WriteAllText("C:\RenteRen\AutoSave", "")

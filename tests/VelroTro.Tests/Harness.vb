@@ -76,9 +76,11 @@ Public Class ProgramUnderTest
     Public Property Controller As ControllerStandIn
     Private ReadOnly Ui As Thread
 
+    ' The program's C:\RenteRen\... paths become names in this working folder.
+    Public Shared ReadOnly Folder As String = Directory.CreateDirectory(Path.Combine(Path.GetTempPath(), "VelroTro.Tests", Guid.NewGuid().ToString())).FullName
+
     Shared Sub New()
-        ' The program's C:\RenteRen\... paths become names in the working folder.
-        Environment.CurrentDirectory = Directory.CreateDirectory(Path.Combine(Path.GetTempPath(), "VelroTro.Tests", Guid.NewGuid().ToString())).FullName
+        Environment.CurrentDirectory = Folder
     End Sub
 
     Public Sub New(Optional withController As Boolean = True)
@@ -91,7 +93,12 @@ Public Class ProgramUnderTest
                         End Sub)
         Ui.SetApartmentState(ApartmentState.STA)
         Ui.Start()
-        Assert.True(shown.Wait(TimeSpan.FromSeconds(60)), "the main window did not open")
+        If Not shown.Wait(TimeSpan.FromSeconds(60)) Then
+            ' What stands in its way, such as a message box, is named.
+            Assert.True(False, "the main window did not open; open: " & String.Join(" | ", Application.OpenForms.Cast(Of Form).Select(
+                        Function(w) w.GetType().Name & " " & If(w.GetType().Name = "MessageBoxForm", CStr(Field(w, "msgbox_text")), w.Text))) &
+                        "; status: " & Form?.txtStatusStrip.Text)
+        End If
         If withController Then Assert.True(Eventually(Function() Form.txtTargetWeight.Text = "10"), "the controller's job was not shown")
     End Sub
 
