@@ -86,18 +86,26 @@ Public Class ProgramUnderTest
     Public Sub New(Optional withController As Boolean = True)
         If withController Then Controller = New ControllerStandIn()
         Dim shown As New ManualResetEventSlim
+        Dim failure As Exception = Nothing
         Ui = New Thread(Sub()
-                            Form = Global.VelroTro.My.MyProject.Forms.frmDataLogger
-                            AddHandler Form.Shown, Sub() shown.Set()
-                            Application.Run(Form)
+                            ' The test host drops what a thread throws, so it is kept for the message.
+                            Try
+                                Form = Global.VelroTro.My.MyProject.Forms.frmDataLogger
+                                AddHandler Form.Shown, Sub() shown.Set()
+                                Application.Run(Form)
+                            Catch ex As Exception
+                                failure = ex
+                                shown.Set()
+                            End Try
                         End Sub)
         Ui.SetApartmentState(ApartmentState.STA)
         Ui.Start()
-        If Not shown.Wait(TimeSpan.FromSeconds(60)) Then
-            ' What stands in its way, such as a message box, is named.
+        If Not shown.Wait(TimeSpan.FromSeconds(60)) OrElse failure IsNot Nothing Then
+            ' What stands in its way, such as a message box or an error, is named.
             Assert.True(False, "the main window did not open; open: " & String.Join(" | ", Application.OpenForms.Cast(Of Form).Select(
                         Function(w) w.GetType().Name & " " & If(w.GetType().Name = "MessageBoxForm", CStr(Field(w, "msgbox_text")), w.Text))) &
-                        "; status: " & Form?.txtStatusStrip.Text)
+                        "; status: " & Form?.txtStatusStrip.Text & "; DISPLAY " & Environment.GetEnvironmentVariable("DISPLAY") &
+                        "; thrown: " & failure?.GetBaseException().ToString())
         End If
         If withController Then Assert.True(Eventually(Function() Form.txtTargetWeight.Text = "10"), "the controller's job was not shown")
     End Sub
