@@ -404,13 +404,13 @@ Partial Public Class frmDataLogger
     End Sub
 
     ''' <summary>
-    ''' Unlike the other AsyncProcess methods, exceptions from UpdateJobValues reach the caller.
+    ''' Unlike the other Async methods, exceptions from UpdateJobValues reach the caller.
     ''' </summary>
-    Public Sub AsyncProcess1()
+    Public Sub AsyncUpdateJobValues()
         UpdateJobValues()
     End Sub
 
-    Public Sub AsyncProcess2()
+    Public Sub AsyncUpdateLogValues()
         Try
             UpdateLogValues()
         Catch ex As Exception
@@ -418,7 +418,7 @@ Partial Public Class frmDataLogger
         End Try
     End Sub
 
-    Public Sub AsyncProcess4()
+    Public Sub AsyncUpdateModes()
         Try
             UpdateModes()
         Catch ex As Exception

@@ -75,19 +75,19 @@ Partial Public Class frmDataLogger
                 If (Command = CMD_SEND_JOB) Then
                     'Async call to update Job
                     JobSerialData = SerialData
-                    Dim serialPortDelegateAsync1 As New MethodInvoker(AddressOf AsyncProcess1)
-                    Dim invokeResultFromAsyncCall = serialPortDelegateAsync1.BeginInvoke(Nothing, Nothing)
+                    Dim JobUpdate As New MethodInvoker(AddressOf AsyncUpdateJobValues)
+                    JobUpdate.BeginInvoke(Nothing, Nothing)
                 ElseIf (Command = CMD_SEND_LOG) Then
                     'Async call to update Log (Pass back Serial Data and BegIN Invoke This)
                     LogSerialData = SerialData
-                    Dim SerialPortDelegateAsync2 As New MethodInvoker(AddressOf AsyncProcess2)
-                    Dim InvokeResultFromAsyncCall = SerialPortDelegateAsync2.BeginInvoke(Nothing, Nothing)
+                    Dim LogUpdate As New MethodInvoker(AddressOf AsyncUpdateLogValues)
+                    LogUpdate.BeginInvoke(Nothing, Nothing)
 
                 ElseIf (Command = CMD_SEND_MODES) Then
                     'Async call to update Modes (Pass back Serial Data and BegIN Invoke This)
                     ModeSerialData = SerialData
-                    Dim SerialPortDelegateAsync4 As New MethodInvoker(AddressOf AsyncProcess4)
-                    Dim InvokeResultFromAsyncCall = SerialPortDelegateAsync4.BeginInvoke(Nothing, Nothing)
+                    Dim ModeUpdate As New MethodInvoker(AddressOf AsyncUpdateModes)
+                    ModeUpdate.BeginInvoke(Nothing, Nothing)
 
                 End If
                 SerialData = Nothing
@@ -98,7 +98,7 @@ Partial Public Class frmDataLogger
         Catch ex As Exception
 
             ' Clearing BusyFlag here keeps one bad line from blocking every later line.
-            Busyflag = False
+            BusyFlag = False
         End Try
 
     End Sub

@@ -21,7 +21,6 @@ Partial Public Class frmDataLogger
 
     'Update button functionality
     Private Sub btnUpdate_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnUpdate.Click
-        Dim myEx As Exception
         Try
             ' Field order is fixed and must match what the controller parses: bulk cutoff, bulk
             ' speed, dribble cutoff, dribble speed, target, check high, check low, drop open, drop
@@ -30,7 +29,7 @@ Partial Public Class frmDataLogger
             ' gives 0 for an empty box. Any write failure is swallowed, so a closed port drops the
             ' update silently.
             ControllerPort.WriteLine("U," & Val(txtBulkCutoffWeight.Text) * 1000 & "," & Val(txtBulkMotorSpeed.Text) & "," & Val(txtDribbleCutoffWeight.Text) * 1000 & "," & Val(txtDribbleMotorSpeed.Text) & "," & Val(txtTargetWeight.Text) * 1000 & "," & Val(txtCheckHi.Text) * 1000 & "," & Val(txtCheckLo.Text) * 1000 & "," & Val(txtDropOpen.Text) * 10 & "," & Val(txtDropClosed.Text) * 10 & "," & Val(txtDribbleDelay.Text) * 10)
-        Catch myEx
+        Catch ex As Exception
         End Try
     End Sub
 
@@ -197,7 +196,6 @@ Partial Public Class frmDataLogger
         Dim ScreenShot As Bitmap = New Bitmap(Me.Bounds.Width + 350, Me.Bounds.Height + 200)
         'Create graphic from bitmap
         Dim graph As Graphics = Graphics.FromImage(ScreenShot)
-        Dim formchart As Integer = 0
         'Copy image from screen to bitmap
         graph.CopyFromScreen(Me.Location, New Point(0, 0), ScreenShot.Size)
         graph.Dispose()
@@ -448,8 +446,8 @@ Partial Public Class frmDataLogger
             If Disconnected = False Then
                 If ControllerPort.IsOpen = False Then
                     MessageBox.Show("Your RenteRen is now disconnected...")
-                    Dim d As New MethodInvoker(AddressOf AsyncProcess3)
-                    ' Runs AsyncProcess3 asynchronously, and EnableRetryButton then marshals
+                    Dim d As New MethodInvoker(AddressOf AsyncEnableRetryButton)
+                    ' Runs AsyncEnableRetryButton asynchronously, and EnableRetryButton then marshals
                     ' itself back to the UI thread.
                     d.BeginInvoke(Nothing, Nothing)
                 End If
@@ -476,7 +474,7 @@ Partial Public Class frmDataLogger
         End Try
     End Sub
 
-    Sub AsyncProcess3()
+    Sub AsyncEnableRetryButton()
         Try
             EnableRetryButton()
         Catch myEx As Exception
