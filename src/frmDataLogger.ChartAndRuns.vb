@@ -135,47 +135,47 @@ Partial Public Class frmDataLogger
             ' Clear first so repeated calls don't stack duplicate bands.
             chrtDataPlot.ChartAreas(0).AxisY.StripLines.Clear()
 
-            Dim txtTarget As New StripLine
-            Dim dribbletext As New StripLine
-            Dim bulktext As New StripLine
+            Dim TargetLine As New StripLine
+            Dim DribbleLine As New StripLine
+            Dim BulkLine As New StripLine
 
-            txtTarget.Interval = 0
-            txtTarget.IntervalOffset = Val(txtTargetWeight.Text)
+            TargetLine.Interval = 0
+            TargetLine.IntervalOffset = Val(txtTargetWeight.Text)
             ' The band is 1/400 of the target thick, e.g. target 100 gives 0.25.
-            txtTarget.StripWidth = Val(txtTargetWeight.Text) / 400
-            txtTarget.Text = "Target - " & txtTargetWeight.Text
-            txtTarget.TextAlignment = StringAlignment.Near
-            txtTarget.TextLineAlignment = StringAlignment.Far
-            txtTarget.Font = New Font(Font.Name, 12, FontStyle.Regular)
-            txtTarget.BackColor = Color.Red
-            txtTarget.ForeColor = Color.White
+            TargetLine.StripWidth = Val(txtTargetWeight.Text) / 400
+            TargetLine.Text = "Target - " & txtTargetWeight.Text
+            TargetLine.TextAlignment = StringAlignment.Near
+            TargetLine.TextLineAlignment = StringAlignment.Far
+            TargetLine.Font = New Font(Font.Name, 12, FontStyle.Regular)
+            TargetLine.BackColor = Color.Red
+            TargetLine.ForeColor = Color.White
 
 
-            chrtDataPlot.ChartAreas(0).AxisY.StripLines.Add(txtTarget)
+            chrtDataPlot.ChartAreas(0).AxisY.StripLines.Add(TargetLine)
 
-            bulktext.Interval = 0
+            BulkLine.Interval = 0
             ' The bulk and dribble bands are placed at FakeBulk and FakeDribble, but their labels
             ' show the text box values.
-            bulktext.IntervalOffset = Val(FakeBulk)
-            bulktext.StripWidth = Val(txtTargetWeight.Text) / 400
-            bulktext.Text = "Bulk - " & txtBulkCutoffWeight.Text
-            bulktext.TextAlignment = StringAlignment.Near
-            bulktext.Font = New Font(Font.Name, 12, FontStyle.Regular)
-            bulktext.ForeColor = Color.White
-            bulktext.BackColor = Color.Green
-            chrtDataPlot.ChartAreas(0).AxisY.StripLines.Add(bulktext)
+            BulkLine.IntervalOffset = Val(FakeBulk)
+            BulkLine.StripWidth = Val(txtTargetWeight.Text) / 400
+            BulkLine.Text = "Bulk - " & txtBulkCutoffWeight.Text
+            BulkLine.TextAlignment = StringAlignment.Near
+            BulkLine.Font = New Font(Font.Name, 12, FontStyle.Regular)
+            BulkLine.ForeColor = Color.White
+            BulkLine.BackColor = Color.Green
+            chrtDataPlot.ChartAreas(0).AxisY.StripLines.Add(BulkLine)
 
-            dribbletext.Interval = 0
-            dribbletext.IntervalOffset = Val(FakeDribble)
-            dribbletext.StripWidth = Val(txtTargetWeight.Text) / 400
-            dribbletext.BackColor = Color.Yellow
-            dribbletext.ForeColor = Color.White
-            dribbletext.TextAlignment = StringAlignment.Near
-            dribbletext.Font = New Font(Font.Name, 12, FontStyle.Regular)
+            DribbleLine.Interval = 0
+            DribbleLine.IntervalOffset = Val(FakeDribble)
+            DribbleLine.StripWidth = Val(txtTargetWeight.Text) / 400
+            DribbleLine.BackColor = Color.Yellow
+            DribbleLine.ForeColor = Color.White
+            DribbleLine.TextAlignment = StringAlignment.Near
+            DribbleLine.Font = New Font(Font.Name, 12, FontStyle.Regular)
 
 
-            chrtDataPlot.ChartAreas(0).AxisY.StripLines.Add(dribbletext)
-            dribbletext.Text = "Dribble - " & txtDribbleCutoffWeight.Text
+            chrtDataPlot.ChartAreas(0).AxisY.StripLines.Add(DribbleLine)
+            DribbleLine.Text = "Dribble - " & txtDribbleCutoffWeight.Text
             ' This resets the Y top to 105% of the target rounded up to 0.1, dropping any growth
             ' from earlier weights. For example, target 100 gives 105.
             MaximumWeight = Math.Ceiling((Val(txtTargetWeight.Text) * 1.05) / 0.1) * 0.1
@@ -383,8 +383,8 @@ Partial Public Class frmDataLogger
             End Try
 
             ' A background thread doesn't keep the process alive after the form closes.
-            t.Start()
-            t.IsBackground = True
+            ConnectionCheckThread.Start()
+            ConnectionCheckThread.IsBackground = True
 
             ' A folder or file error is reported above and doesn't skip the thread start, the
             ' connection or the chart setup.

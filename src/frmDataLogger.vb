@@ -8,7 +8,7 @@ Partial Public Class frmDataLogger
 
     ''' <summary>
     ''' Field initializers run before InitializeComponent, including the Stopwatch, the chart Series
-    ''' and thread t. So none of them may touch a control, since the controls do not exist yet at
+    ''' and ConnectionCheckThread. So none of them may touch a control, since the controls do not exist yet at
     ''' that point.
     ''' </summary>
     Public Sub New()
@@ -173,10 +173,10 @@ Partial Public Class frmDataLogger
     Dim SyncDump As String = ""
 
     'Connection Check
-    Dim t As New Thread( _
+    Dim ConnectionCheckThread As New Thread( _
   New ThreadStart(AddressOf IsItConnected))
     ''' <summary>
-    ''' This defaults to False. Thread t above is only constructed with the form, not started, and
+    ''' This defaults to False. ConnectionCheckThread above is only constructed with the form, not started, and
     ''' runs IsItConnected once started.
     ''' </summary>
     Dim bExitThread As Boolean

@@ -189,7 +189,7 @@ Public Class ProgramUnderTest
     Public Sub Dispose() Implements IDisposable.Dispose
         ' The program's end stops its connection watch, which the test process outlives; so the
         ' watch is told to stop here, and a disconnected message it already shows is answered.
-        Dim watch = CType(Field(Form, "t"), Thread)
+        Dim watch = CType(Field(Form, "ConnectionCheckThread"), Thread)
         Form.GetType().GetField("bExitThread", BindingFlags.NonPublic Or BindingFlags.Instance).SetValue(Form, True)
         If Not watch.Join(2500) Then AnswerMessage(Disconnected)
         If Not Form.IsDisposed Then Run(Sub() Form.Close())
