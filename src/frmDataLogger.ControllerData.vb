@@ -179,19 +179,19 @@ Partial Public Class frmDataLogger
                     Status = LogSerialData(1)
                     ' Codes 14, 15 and anything above 17 show "Other".
                     Select Case Status
-                        Case 0, 1, 2, 3, 4
+                        Case DONE, H001, H002, H003, H004
                             txtStatus.Text = "Job Stopped"
-                        Case 5, 6
+                        Case DUMP1, DUMP2
                             txtStatus.Text = "Dump"
-                        Case 7, 8, 9
+                        Case RUN_PREP, INIT_MOTOR_ON, BULK
                             txtStatus.Text = "Bulk"
-                        Case 10, 11
+                        Case DRIBBLE_DELAY, DRIBBLE
                             txtStatus.Text = "Dribble"
-                        Case 12
+                        Case EVAL
                             txtStatus.Text = "Evaluating"
-                        Case 13
+                        Case EVAL_BUMP
                             txtStatus.Text = "Bump"
-                        Case 16, 17
+                        Case MANUAL_DUMP1, MANUAL_DUMP2
                             txtStatus.Text = "Manual Dump"
                         Case Else
                             txtStatus.Text = "Other"
@@ -253,7 +253,7 @@ Partial Public Class frmDataLogger
                     UpdateData()
                     ' Job editing is offered only when idle: not weighing, not paused, and Status
                     ' below 5 or above 13.
-                    If IsWeighing = False And IsPaused = False And (Status < 5 Or Status > 13) Then
+                    If IsWeighing = False And IsPaused = False And (Status < DUMP1 Or Status > EVAL_BUMP) Then
                         btnSaveJob.Visible = True
                         btnLoadJob.Visible = True
                         btnUpdate.Visible = True
@@ -285,14 +285,14 @@ Partial Public Class frmDataLogger
     Sub UpdateData()
         Try
             'show start button only while the status is below bulk
-            If Status < 7 Then
+            If Status < RUN_PREP Then
                 IsWeighing = False
                 btnStartJob.Show()
 
             End If
 
             ' If we get a weighing status for the first time after a job stops...
-            If Status > 6 And Status < 13 And IsWeighing = False Then
+            If Status > DUMP2 And Status < EVAL_BUMP And IsWeighing = False Then
 
                 'Check the start flag. if it's false...
                 If StartFlag = False Then
@@ -304,7 +304,7 @@ Partial Public Class frmDataLogger
                     Stopwatch.Start()
                     IsWeighing = True
                 End If
-            ElseIf (Status >= 12 And Status < 16) Then
+            ElseIf (Status >= EVAL And Status < MANUAL_DUMP1) Then
                 EvaluatingFlag = True
             End If
             'while we are weighing
@@ -318,7 +318,7 @@ Partial Public Class frmDataLogger
             If EvaluatingFlag Then
 
                 'If the status has gone back to dump or stopped,
-                If Status < 6 Then
+                If Status < DUMP2 Then
                     StopFlag = True
                     IsWeighing = False
                     EvaluatingFlag = False
