@@ -8,8 +8,8 @@ Partial Public Class frmDataLogger
 
     ''' <summary>
     ''' Field initializers run before InitializeComponent, including the Stopwatch, the chart Series
-    ''' and ConnectionCheckThread. So none of them may touch a control, since the controls do not exist yet at
-    ''' that point.
+    ''' and ConnectionCheckThread. So none of them may touch a control, since the controls do not
+    ''' exist yet at that point.
     ''' </summary>
     Public Sub New()
         InitializeComponent()
@@ -176,8 +176,8 @@ Partial Public Class frmDataLogger
     Dim ConnectionCheckThread As New Thread( _
   New ThreadStart(AddressOf IsItConnected))
     ''' <summary>
-    ''' This defaults to False. ConnectionCheckThread above is only constructed with the form, not started, and
-    ''' runs IsItConnected once started.
+    ''' This defaults to False. ConnectionCheckThread above is only constructed with the form, not
+    ''' started, and runs IsItConnected once started.
     ''' </summary>
     Dim bExitThread As Boolean
 
